@@ -102,14 +102,14 @@ Public Class Form1
 
     Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Me.Menu = MainMenu1
-        Form.ActiveForm.AllowDrop = True
+        Me.AllowDrop = True
         TextBox1.Text = URL_number.ToString
         TextBox3.Text = URL_prolog
         TextBox4.Text = URL_epilog
         TextBox2.Text = URL_prolog & URL_number.ToString & URL_epilog
         ' The integer division gives a Double. Minimum is 2 and Maximum keeps the TrackBar default
         ' of 10, so opacity ranges from 0.2 to 1.0.
-        Form.ActiveForm.Opacity = TrackBar1.Value / TrackBar1.Maximum
+        Me.Opacity = TrackBar1.Value / TrackBar1.Maximum
         ' FileName is set only here. Later starts only replace Arguments, so this first start
         ' opens the browser with no address.
         URL_Process.StartInfo.FileName = "IExplore.exe"
