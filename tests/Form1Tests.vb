@@ -110,13 +110,19 @@ Public Class Form1Tests
 
     <Fact>
     Public Sub DropSplitsAddress()
+        Assert.True(Window.AllowDrop)
         For Each entry In {({"http://img.example/gallery/pic_0815_large.png", "http://img.example/gallery/pic_", "815", "_large.png"}),
                            ({"http://img.example/12", "http://img.example/", "12", ""}),
                            ({"http://img.example/", "http://img.example/", "0", ""})}
-            Raise(Window, "OnDragDrop", New DragEventArgs(New DataObject(DataFormats.Text, entry(0)), 0, 0, 0, DragDropEffects.Copy, DragDropEffects.Copy))
+            Dim drop As New DragEventArgs(New DataObject(DataFormats.Text, entry(0)), 0, 0, 0, DragDropEffects.Copy, DragDropEffects.None)
+            Raise(Window, "OnDragEnter", drop)
+            Assert.Equal(DragDropEffects.Copy, drop.Effect)
+            Raise(Window, "OnDragDrop", drop)
             Assert.Equal(entry.Skip(1), {Window.TextBox3.Text, Window.TextBox1.Text, Window.TextBox4.Text})
         Next
         Dim noText As New DragEventArgs(New DataObject(DataFormats.Bitmap, New Drawing.Bitmap(1, 1)), 0, 0, 0, DragDropEffects.Copy, DragDropEffects.Copy)
+        Raise(Window, "OnDragEnter", noText)
+        Assert.Equal(DragDropEffects.None, noText.Effect)
         Assert.Contains("IncrementalOpenWebPage", MessageBoxCaption(Sub() Raise(Window, "OnDragDrop", noText)))
     End Sub
 
