@@ -235,8 +235,11 @@ Public Class Form1
             URL_number = 0
         End If
         ' Writes the parsed value back, so text that Val partly ignored is replaced by the number
-        ' actually used.
-        TextBox1.Text = URL_number.ToString
+        ' actually used. The caret then goes behind it, so digits typed next follow the number.
+        If TextBox1.Text <> URL_number.ToString Then
+            TextBox1.Text = URL_number.ToString
+            TextBox1.SelectionStart = TextBox1.Text.Length
+        End If
         TextBox2.Text = URL_prolog & URL_number.ToString & URL_epilog
     End Sub
 
