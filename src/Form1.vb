@@ -277,7 +277,7 @@ Public Class Form1
     End Sub
 
     Private Sub TrackBar1_Scroll(ByVal sender As Object, ByVal e As System.EventArgs) Handles TrackBar1.Scroll
-        Form.ActiveForm.Opacity = TrackBar1.Value / TrackBar1.Maximum
+        Me.Opacity = TrackBar1.Value / TrackBar1.Maximum
     End Sub
 
     Private Sub MenuItem2_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem2.Click

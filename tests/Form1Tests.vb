@@ -131,6 +131,18 @@ Public Class Form1Tests
         Window.TrackBar1.Value = 6
         Raise(Window.TrackBar1, "OnScroll", EventArgs.Empty)
         Assert.Equal(0.6, Window.Opacity, 2)
+        ' A mouse wheel over the track bar scrolls it while another window is active.
+        Using other As New Form()
+            other.Show()
+            Dim deadline As Date = Date.Now.AddSeconds(10)
+            Do While Form.ActiveForm IsNot other And Date.Now < deadline
+                Application.DoEvents()
+                Threading.Thread.Sleep(20)
+            Loop
+            Window.TrackBar1.Value = 4
+            Raise(Window.TrackBar1, "OnScroll", EventArgs.Empty)
+            Assert.Equal(0.4, Window.Opacity, 2)
+        End Using
     End Sub
 
     <Fact>
