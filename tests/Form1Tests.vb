@@ -7,9 +7,14 @@ Public Class Form1Tests
     Public Sub New()
         Environment.SetEnvironmentVariable("IEXPLORE_LOG", Log)
         Window = New Form1()
-        Window.Show()
+        ShowActive(Window)
+    End Sub
+
+    ' Shows form and waits until it is the active form.
+    Private Sub ShowActive(ByVal target As Form)
+        target.Show()
         Dim deadline As Date = Date.Now.AddSeconds(10)
-        Do While Form.ActiveForm IsNot Window And Date.Now < deadline
+        Do While Form.ActiveForm IsNot target And Date.Now < deadline
             Application.DoEvents()
             Threading.Thread.Sleep(20)
         Loop
@@ -133,12 +138,7 @@ Public Class Form1Tests
         Assert.Equal(0.6, Window.Opacity, 2)
         ' A mouse wheel over the track bar scrolls it while another window is active.
         Using other As New Form()
-            other.Show()
-            Dim deadline As Date = Date.Now.AddSeconds(10)
-            Do While Form.ActiveForm IsNot other And Date.Now < deadline
-                Application.DoEvents()
-                Threading.Thread.Sleep(20)
-            Loop
+            ShowActive(other)
             Window.TrackBar1.Value = 4
             Raise(Window.TrackBar1, "OnScroll", EventArgs.Empty)
             Assert.Equal(0.4, Window.Opacity, 2)
