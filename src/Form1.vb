@@ -49,7 +49,7 @@ Public Class Form1
         URL_Process_Start_With_New_StartInfo_Arguments()
     End Sub
 
-    Private Sub URL_Process_CloseMainWindow_If_HasExited()
+    Private Sub URL_Process_CloseMainWindow_If_Not_HasExited()
         If Not URL_Process.HasExited Then
             URL_Process.CloseMainWindow()
         End If
@@ -58,7 +58,7 @@ Public Class Form1
     Private Sub URL_Process_Start_With_New_StartInfo_Arguments()
         ' Asks the browser started last time to close its main window before the same Process
         ' object is started again with the new address.
-        URL_Process_CloseMainWindow_If_HasExited()
+        URL_Process_CloseMainWindow_If_Not_HasExited()
         URL_Process.StartInfo.Arguments = URL_prolog & URL_number.ToString & URL_epilog
         URL_Process.Start()
     End Sub
@@ -117,7 +117,7 @@ Public Class Form1
     End Sub
 
     Private Sub Form1_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Closed
-        URL_Process_CloseMainWindow_If_HasExited()
+        URL_Process_CloseMainWindow_If_Not_HasExited()
     End Sub
 
     Private Sub Form1_DragEnter(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles MyBase.DragEnter
