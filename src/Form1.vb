@@ -75,24 +75,24 @@ Public Class Form1
     Private Sub About_Box()
         MsgBox( _
           "Obberex® IncrementalOpenWebPage is a tool to open web pages with incremental URLs using IE. " & _
-            "Use the ToolTips to get information on each control." & Chr(13) & Chr(13) & _
-          "<Composed URL> = <URL Prolog> + <URL Number> + <URL Epilog>" & Chr(13) & _
-          "Load button loads the <Composed URL> as it is currently displayed" & Chr(13) & _
+            "Use the ToolTips to get information on each control." & vbCr & vbCr & _
+          "<Composed URL> = <URL Prolog> + <URL Number> + <URL Epilog>" & vbCr & _
+          "Load button loads the <Composed URL> as it is currently displayed" & vbCr & _
           "Next/Previous buttons increment/decrement the <URL Number> " & _
-            "within the URL and load the resulting <Composed URL>" & Chr(13) & _
-          "<URL Prolog>, <URL Number>, and <URL Epilog> can be edited manually." & Chr(13) & _
-          Chr(13) & _
+            "within the URL and load the resulting <Composed URL>" & vbCr & _
+          "<URL Prolog>, <URL Number>, and <URL Epilog> can be edited manually." & vbCr & _
+          vbCr & _
           "Drag'n'Drop support: drag any URL (e.g. from the address bar within IE) on the window " & _
             "and it will be automatically split into <URL Prolog>, <URL Number>, and <URL Epilog> " & _
-            "when it is dropped." & Chr(13) & _
-          "<URL Number> with leading zeros are not supported." & Chr(13) & _
-          Chr(13) & Chr(13) & _
-          "Version: 1.0.0.1" & Chr(13) & _
-          Chr(13) & _
-          "Copyright © 2004 by Sample-Soft® (Engineering Office John Doe)" & Chr(13) & _
-          Chr(13) & _
-          "Author: John Doe" & Chr(13) & _
-          Chr(13) & _
+            "when it is dropped." & vbCr & _
+          "<URL Number> with leading zeros are not supported." & vbCr & _
+          vbCr & vbCr & _
+          "Version: 1.0.0.1" & vbCr & _
+          vbCr & _
+          "Copyright © 2004 by Sample-Soft® (Engineering Office John Doe)" & vbCr & _
+          vbCr & _
+          "Author: John Doe" & vbCr & _
+          vbCr & _
           "Homepage: http://www.sample-tools.example/John_Doe's_Obberex_Tools.htm", _
            MsgBoxStyle.ApplicationModal Or _
            MsgBoxStyle.Information, _
