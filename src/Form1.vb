@@ -107,8 +107,8 @@ Public Class Form1
         TextBox3.Text = URL_prolog
         TextBox4.Text = URL_epilog
         TextBox2.Text = URL_prolog & URL_number.ToString & URL_epilog
-        ' The integer division gives a Double. Minimum is 2 and Maximum keeps the TrackBar default
-        ' of 10, so opacity ranges from 0.2 to 1.0.
+        ' The / operator divides as Double, not as integers. Minimum is 2 and Maximum keeps the
+        ' TrackBar default of 10, so opacity ranges from 0.2 to 1.0.
         Me.Opacity = TrackBar1.Value / TrackBar1.Maximum
         ' FileName is set only here. Later starts only replace Arguments, so this first start
         ' opens the browser with no address.
