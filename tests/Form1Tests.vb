@@ -10,14 +10,19 @@ Public Class Form1Tests
         ShowActive(Window)
     End Sub
 
-    ' Shows form and waits until it is the active form.
-    Private Sub ShowActive(ByVal target As Form)
-        target.Show()
-        Dim deadline As Date = Date.Now.AddSeconds(10)
-        Do While Form.ActiveForm IsNot target And Date.Now < deadline
+    ' Handles window messages until done returns True or the seconds have passed.
+    Private Sub WaitUntil(ByVal done As Func(Of Boolean), ByVal seconds As Integer)
+        Dim deadline As Date = Date.Now.AddSeconds(seconds)
+        Do Until done() Or Date.Now >= deadline
             Application.DoEvents()
             Threading.Thread.Sleep(20)
         Loop
+    End Sub
+
+    ' Shows form and waits until it is the active form.
+    Private Sub ShowActive(ByVal target As Form)
+        target.Show()
+        WaitUntil(Function() Form.ActiveForm Is target, 10)
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
@@ -27,11 +32,7 @@ Public Class Form1Tests
 
     ' The lines the browser stand-in recorded, once there are at least count of them.
     Private Function Browser(ByVal count As Integer) As String()
-        Dim deadline As Date = Date.Now.AddSeconds(5)
-        Do While File.ReadAllLines(Log).Length < count And Date.Now < deadline
-            Application.DoEvents()
-            Threading.Thread.Sleep(20)
-        Loop
+        WaitUntil(Function() File.ReadAllLines(Log).Length >= count, 5)
         Threading.Thread.Sleep(200)
         Return File.ReadAllLines(Log)
     End Function
